@@ -246,7 +246,7 @@ Public Class clsLorlaRex
         ' A leader starting with "*F*" is replaced by the current folder's name plus the rest,
         ' e.g. path "C:\in\A" with "*F*x" gives "Ax".
         If strLeader.Length >= 3 AndAlso strLeader.Substring(0, 3) = "*F*" Then
-            strLeader2 = strPath.Substring(InStrRev(strPath, "\")) & strLeader.Substring(3)
+            strLeader2 = strPath.Substring(InStrRev(strPath, IO.Path.DirectorySeparatorChar)) & strLeader.Substring(3)
         Else
             strLeader2 = strLeader
         End If
@@ -266,7 +266,7 @@ Public Class clsLorlaRex
                     intCounter += 1
                     ' E.g. target "D:\out", leader "P", counter 12, pattern "000", follower "_a",
                     ' strExt ".jpg" gives "D:\out\P012_a.jpg".
-                    strTarget = strPathTarget & "\" & strLeader2 & Format(intCounter, strF) & strFollower & strExt
+                    strTarget = strPathTarget & IO.Path.DirectorySeparatorChar & strLeader2 & Format(intCounter, strF) & strFollower & strExt
 
                     ' With resizing on, every file goes through ResizeCopy. Otherwise only ".JPG"
                     ' is copied byte for byte, and other types are re-encoded as JPEG.
@@ -312,11 +312,11 @@ Public Class clsLorlaRex
 
                     ' Files that are not targets keep their own name, and "+" is added only while
                     ' that name is taken.
-                    strTarget = strPathTarget & "\" & strStem & myFileInfo.Extension
+                    strTarget = strPathTarget & IO.Path.DirectorySeparatorChar & strStem & myFileInfo.Extension
 
                     Do While System.IO.File.Exists(strTarget)
                         strStem &= "+"
-                        strTarget = strPathTarget & "\" & strStem & myFileInfo.Extension
+                        strTarget = strPathTarget & IO.Path.DirectorySeparatorChar & strStem & myFileInfo.Extension
                     Loop
 
                     strMd5 = RawCopy(strFile, strTarget)

@@ -1,0 +1,196 @@
+Imports System.Drawing
+Imports System.IO
+Imports LorlaRex
+Imports Xunit
+
+''' <summary>
+''' The library's jobs, each on folders of its own. GetFiles returns names unsorted on Linux, so
+''' where a folder holds several numbered files only the set of new names is checked.
+''' </summary>
+Public Class LorlaRexTests
+
+    Private ReadOnly sep As String = Path.DirectorySeparatorChar
+
+    ''' <summary>in: a.jpg, b.jpg, note.txt, sub/d.jpg and an empty folder; out already exists.</summary>
+    Private Function MakeSource(strRoot As String) As String
+        Dim strIn As String = Path.Combine(strRoot, "in")
+        MakeImage(Path.Combine(strIn, "a.jpg"), 40, 30)
+        MakeImage(Path.Combine(strIn, "b.jpg"), 40, 30)
+        MakeText(Path.Combine(strIn, "note.txt"), "note")
+        MakeImage(Path.Combine(strIn, "sub", "d.jpg"), 40, 30)
+        Directory.CreateDirectory(Path.Combine(strIn, "empty"))
+        Directory.CreateDirectory(Path.Combine(strRoot, "out"))
+        Return strIn
+    End Function
+
+    <Fact>
+    Public Sub NumericRenameCopy_NumbersCopiesInAMirroredTree()
+        Dim strRoot As String = NewFolder()
+        Dim strIn As String = MakeSource(strRoot)
+        Dim strOut As String = Path.Combine(strRoot, "out")
+        MakeText(Path.Combine(strOut, "note.txt"), "older")
+        Dim lr As New clsLorlaRex
+
+        ' Start number 4, reset per folder, other files copied, empty folders erased.
+        Assert.True(lr.NumericRenameCopy(strIn, strOut, ".jpg", ".JPG.JPEG.PNG", "P", "_a", True, 3, 4, True, True))
+
+        Assert.Equal({"P005_a.jpg", "P006_a.jpg", "note+.txt", "note.txt"}, NamesIn(strOut))
+        Assert.Equal("note", File.ReadAllText(Path.Combine(strOut, "note+.txt")))
+        Assert.Equal({"P001_a.jpg"}, NamesIn(Path.Combine(strOut, "sub")))
+        Assert.False(Directory.Exists(Path.Combine(strOut, "empty")))
+        ' The log line of each copy ends with the copy's MD5.
+        Dim strCopy As String = Path.Combine(strOut, "sub", "P001_a.jpg")
+        Assert.Contains(lr.CurrentLog, Function(s) s.EndsWith("""" & strCopy & """ MD5:" & Md5Of(strCopy)))
+        Assert.Equal(File.ReadAllBytes(Path.Combine(strIn, "sub", "d.jpg")), File.ReadAllBytes(strCopy))
+    End Sub
+
+    <Fact>
+    Public Sub NumericRenameCopy_CarriesNumbersOnAndSkipsOtherFiles()
+        Dim strRoot As String = NewFolder()
+        Dim strIn As String = MakeSource(strRoot)
+        Dim strOut As String = Path.Combine(strRoot, "out")
+        Dim lr As New clsLorlaRex
+
+        Assert.True(lr.NumericRenameCopy(strIn, strOut, ".jpg", ".JPG", "", "", False, 2, 0, False, False))
+
+        Assert.Equal({"01.jpg", "02.jpg"}, NamesIn(strOut))
+        Assert.Equal({"03.jpg"}, NamesIn(Path.Combine(strOut, "sub")))
+        Assert.True(Directory.Exists(Path.Combine(strOut, "empty")))
+    End Sub
+
+    <Fact>
+    Public Sub NumericRenameCopy_FolderLeaderTakesEachFoldersName()
+        Dim strRoot As String = NewFolder()
+        Dim strIn As String = MakeSource(strRoot)
+        Dim strOut As String = Path.Combine(strRoot, "out")
+        Dim lr As New clsLorlaRex
+
+        Assert.True(lr.NumericRenameCopy(strIn, strOut, ".jpg", ".JPG", "*F*x", "_a", False, 3, 0, True, False))
+
+        Assert.Equal({"inx001_a.jpg", "inx002_a.jpg"}, NamesIn(strOut))
+        Assert.Equal({"subx001_a.jpg"}, NamesIn(Path.Combine(strOut, "sub")))
+    End Sub
+
+    <Fact>
+    Public Sub NumericRenameCopy_ResizesToTheLimitAsJpeg()
+        Dim strRoot As String = NewFolder()
+        Dim strIn As String = Path.Combine(strRoot, "in")
+        Dim strOut As String = Path.Combine(strRoot, "out")
+        MakeImage(Path.Combine(strIn, "wide.png"), 200, 100)
+        Directory.CreateDirectory(strOut)
+        Dim lr As New clsLorlaRex With {.ResizeLimit = 100, .InterpolationMode = "highqualitybicubic"}
+
+        Assert.True(lr.NumericRenameCopy(strIn, strOut, ".jpg", ".PNG", "P", "", False, 1, 0))
+
+        Using myImage As Image = Image.FromFile(Path.Combine(strOut, "P1.jpg"))
+            Assert.Equal(New Size(100, 50), myImage.Size)
+            Assert.Equal(Imaging.ImageFormat.Jpeg, myImage.RawFormat)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NumericRenameCopy_CopiesASmallJpgUnchangedWhenResizing()
+        Dim strRoot As String = NewFolder()
+        Dim strIn As String = Path.Combine(strRoot, "in")
+        Dim strOut As String = Path.Combine(strRoot, "out")
+        MakeImage(Path.Combine(strIn, "tall.jpg"), 30, 60)
+        Directory.CreateDirectory(strOut)
+        Dim lr As New clsLorlaRex With {.ResizeLimit = 100}
+
+        Assert.True(lr.NumericRenameCopy(strIn, strOut, ".jpg", ".JPG", "P", "", False, 1, 0))
+
+        Assert.Equal(File.ReadAllBytes(Path.Combine(strIn, "tall.jpg")), File.ReadAllBytes(Path.Combine(strOut, "P1.jpg")))
+    End Sub
+
+    <Fact>
+    Public Sub NumericRenameCopy_RefusesAMissingSourceAndRejectedCharacters()
+        Dim strRoot As String = NewFolder()
+        Dim strIn As String = MakeSource(strRoot)
+        Dim strOut As String = Path.Combine(strRoot, "out")
+        Dim lr As New clsLorlaRex
+
+        Assert.False(lr.NumericRenameCopy(Path.Combine(strRoot, "none"), strOut, ".jpg", ".JPG", "P", "", False, 2, 0))
+        Assert.Contains("は存在しないフォルダーです", lr.CurrentLog.Single())
+        Assert.False(lr.NumericRenameCopy(strIn, strOut, ".jpg", ".JPG", "P?", "", False, 2, 0))
+        Assert.Contains("""P?"" はファイル名に不適切な文字を含んでいます", lr.CurrentLog.Single())
+        Assert.False(lr.NumericRenameCopy(strIn, strOut, ".jpg", ".JPG", "P", "a;b", False, 2, 0))
+        Assert.Contains("""a;b"" はファイル名に不適切な文字を含んでいます", lr.CurrentLog.Single())
+        Assert.Empty(Directory.GetFileSystemEntries(strOut))
+    End Sub
+
+    ''' <summary>in: x.jpg, 01.jpg (already named like a target), note.txt and sub/y.jpg.</summary>
+    Private Function MakeRenameFolder() As String
+        Dim strIn As String = NewFolder()
+        MakeImage(Path.Combine(strIn, "x.jpg"), 20, 20)
+        MakeImage(Path.Combine(strIn, "01.jpg"), 20, 20)
+        MakeText(Path.Combine(strIn, "note.txt"), "note")
+        MakeImage(Path.Combine(strIn, "sub", "y.jpg"), 20, 20)
+        Return strIn
+    End Function
+
+    <Fact>
+    Public Sub NumericRename_RenumbersInPlaceResetOrCarriedOn()
+        Dim strIn As String = MakeRenameFolder()
+        Dim lr As New clsLorlaRex
+
+        Assert.True(lr.NumericRename(strIn, ".jpg", "", 2, 0, True))
+        Assert.Equal({"01.jpg", "02.jpg", "note.txt"}, NamesIn(strIn))
+        Assert.Equal({"01.jpg"}, NamesIn(Path.Combine(strIn, "sub")))
+
+        ' The extension matches in any case, and the new names take the one given.
+        Assert.True(lr.NumericRename(strIn, ".JPG", "R", 3, 10, False))
+        Assert.Equal({"R011.JPG", "R012.JPG", "note.txt"}, NamesIn(strIn))
+        Assert.Equal({"R013.JPG"}, NamesIn(Path.Combine(strIn, "sub")))
+    End Sub
+
+    <Fact>
+    Public Sub NumericRename_RefusesAMissingFolderAndARejectedLeader()
+        Dim strIn As String = MakeRenameFolder()
+        Dim lr As New clsLorlaRex
+
+        Assert.False(lr.NumericRename(strIn & sep & "none", ".jpg", "", 2, 0))
+        Assert.Contains("は存在しないフォルダーです", lr.CurrentLog.Single())
+        Assert.False(lr.NumericRename(strIn, ".jpg", "a/b", 2, 0))
+        Assert.Contains("はファイル名に不適切な文字を含んでいます", lr.CurrentLog.Single())
+        Assert.Equal({"01.jpg", "note.txt", "x.jpg"}, NamesIn(strIn))
+    End Sub
+
+    <Fact>
+    Public Sub FolderHousekeeping()
+        Dim strRoot As String = NewFolder()
+        MakeText(Path.Combine(strRoot, "a.txt"), "a")
+        MakeText(Path.Combine(strRoot, "full", "b.txt"), "b")
+        MakeText(Path.Combine(strRoot, "full", "deeper", "c.txt"), "c")
+        Directory.CreateDirectory(Path.Combine(strRoot, "hollow", "inner"))
+        Dim lr As New clsLorlaRex
+
+        Assert.Equal(3, lr.NumberOfFilesIn(strRoot))
+
+        ' Only folders holding nothing go, the inner one before the one around it.
+        lr.EraseEmptyFolder(strRoot)
+        Assert.False(Directory.Exists(Path.Combine(strRoot, "hollow")))
+        Assert.True(File.Exists(Path.Combine(strRoot, "full", "deeper", "c.txt")))
+
+        ' Everything inside goes, the top folder stays.
+        lr.EraseAllFilesAndFolders(strRoot)
+        Assert.True(Directory.Exists(strRoot))
+        Assert.Empty(Directory.GetFileSystemEntries(strRoot))
+    End Sub
+
+    <Fact>
+    Public Sub RawCopy_OverwritesAndReturnsTheMd5()
+        Dim strRoot As String = NewFolder()
+        Dim strSource As String = Path.Combine(strRoot, "s.txt")
+        Dim strTarget As String = Path.Combine(strRoot, "t.txt")
+        MakeText(strSource, "new text")
+        MakeText(strTarget, "old")
+        Dim lr As New clsLorlaRex
+
+        Assert.Equal(Md5Of(strSource), lr.RawCopy(strSource, strTarget))
+        Assert.Equal("new text", File.ReadAllText(strTarget))
+
+        Assert.Equal("", lr.RawCopy(Path.Combine(strRoot, "none.txt"), strTarget))
+        Assert.StartsWith("LOG: RawCopy Error: ", lr.CurrentLog.Last())
+    End Sub
+
+End Class
