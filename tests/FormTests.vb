@@ -63,7 +63,7 @@ Public Class FormTests
         Assert.Equal({"N01_r.jpg", "N02_r.jpg", "note.txt"}, NamesIn(strOut))
         Assert.Equal({"N01_r.jpg"}, NamesIn(Path.Combine(strOut, "sub")))
         Assert.Equal({Path.Combine(strOut, "sub")}, Directory.GetDirectories(strOut))
-        Dim mySizes = Directory.GetFiles(strOut, "*.jpg").Select(Function(f) Image.FromFile(f).Size)
+        Dim mySizes = Directory.GetFiles(strOut, "*.jpg").Select(Function(f) Image.FromFile(f).Size).ToArray()
         Assert.Contains(New Size(320, 240), mySizes)
         Assert.Contains(New Size(100, 50), mySizes)
         Assert.False(frm.ProgressBar1.Visible)

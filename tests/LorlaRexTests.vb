@@ -9,27 +9,25 @@ Imports Xunit
 ''' </summary>
 Public Class LorlaRexTests
 
-    Private ReadOnly sep As String = Path.DirectorySeparatorChar
+    Private ReadOnly lr As New clsLorlaRex
+    Private ReadOnly strRoot As String = NewFolder()
+    Private ReadOnly strIn As String = Path.Combine(strRoot, "in")
+    Private ReadOnly strOut As String = Path.Combine(strRoot, "out")
 
     ''' <summary>in: a.jpg, b.jpg, note.txt, sub/d.jpg and an empty folder; out already exists.</summary>
-    Private Function MakeSource(strRoot As String) As String
-        Dim strIn As String = Path.Combine(strRoot, "in")
+    Private Sub MakeSource()
         MakeImage(Path.Combine(strIn, "a.jpg"), 40, 30)
         MakeImage(Path.Combine(strIn, "b.jpg"), 40, 30)
         MakeText(Path.Combine(strIn, "note.txt"), "note")
         MakeImage(Path.Combine(strIn, "sub", "d.jpg"), 40, 30)
         Directory.CreateDirectory(Path.Combine(strIn, "empty"))
-        Directory.CreateDirectory(Path.Combine(strRoot, "out"))
-        Return strIn
-    End Function
+        Directory.CreateDirectory(strOut)
+    End Sub
 
     <Fact>
     Public Sub NumericRenameCopy_NumbersCopiesInAMirroredTree()
-        Dim strRoot As String = NewFolder()
-        Dim strIn As String = MakeSource(strRoot)
-        Dim strOut As String = Path.Combine(strRoot, "out")
+        MakeSource()
         MakeText(Path.Combine(strOut, "note.txt"), "older")
-        Dim lr As New clsLorlaRex
 
         ' Start number 4, reset per folder, other files copied, empty folders erased.
         Assert.True(lr.NumericRenameCopy(strIn, strOut, ".jpg", ".JPG.JPEG.PNG", "P", "_a", True, 3, 4, True, True))
@@ -46,10 +44,7 @@ Public Class LorlaRexTests
 
     <Fact>
     Public Sub NumericRenameCopy_CarriesNumbersOnAndSkipsOtherFiles()
-        Dim strRoot As String = NewFolder()
-        Dim strIn As String = MakeSource(strRoot)
-        Dim strOut As String = Path.Combine(strRoot, "out")
-        Dim lr As New clsLorlaRex
+        MakeSource()
 
         Assert.True(lr.NumericRenameCopy(strIn, strOut, ".jpg", ".JPG", "", "", False, 2, 0, False, False))
 
@@ -60,10 +55,7 @@ Public Class LorlaRexTests
 
     <Fact>
     Public Sub NumericRenameCopy_FolderLeaderTakesEachFoldersName()
-        Dim strRoot As String = NewFolder()
-        Dim strIn As String = MakeSource(strRoot)
-        Dim strOut As String = Path.Combine(strRoot, "out")
-        Dim lr As New clsLorlaRex
+        MakeSource()
 
         Assert.True(lr.NumericRenameCopy(strIn, strOut, ".jpg", ".JPG", "*F*x", "_a", False, 3, 0, True, False))
 
@@ -73,12 +65,10 @@ Public Class LorlaRexTests
 
     <Fact>
     Public Sub NumericRenameCopy_ResizesToTheLimitAsJpeg()
-        Dim strRoot As String = NewFolder()
-        Dim strIn As String = Path.Combine(strRoot, "in")
-        Dim strOut As String = Path.Combine(strRoot, "out")
         MakeImage(Path.Combine(strIn, "wide.png"), 200, 100)
         Directory.CreateDirectory(strOut)
-        Dim lr As New clsLorlaRex With {.ResizeLimit = 100, .InterpolationMode = "highqualitybicubic"}
+        lr.ResizeLimit = 100
+        lr.InterpolationMode = "highqualitybicubic"
 
         Assert.True(lr.NumericRenameCopy(strIn, strOut, ".jpg", ".PNG", "P", "", False, 1, 0))
 
@@ -90,12 +80,9 @@ Public Class LorlaRexTests
 
     <Fact>
     Public Sub NumericRenameCopy_CopiesASmallJpgUnchangedWhenResizing()
-        Dim strRoot As String = NewFolder()
-        Dim strIn As String = Path.Combine(strRoot, "in")
-        Dim strOut As String = Path.Combine(strRoot, "out")
         MakeImage(Path.Combine(strIn, "tall.jpg"), 30, 60)
         Directory.CreateDirectory(strOut)
-        Dim lr As New clsLorlaRex With {.ResizeLimit = 100}
+        lr.ResizeLimit = 100
 
         Assert.True(lr.NumericRenameCopy(strIn, strOut, ".jpg", ".JPG", "P", "", False, 1, 0))
 
@@ -104,10 +91,7 @@ Public Class LorlaRexTests
 
     <Fact>
     Public Sub NumericRenameCopy_RefusesAMissingSourceAndRejectedCharacters()
-        Dim strRoot As String = NewFolder()
-        Dim strIn As String = MakeSource(strRoot)
-        Dim strOut As String = Path.Combine(strRoot, "out")
-        Dim lr As New clsLorlaRex
+        MakeSource()
 
         Assert.False(lr.NumericRenameCopy(Path.Combine(strRoot, "none"), strOut, ".jpg", ".JPG", "P", "", False, 2, 0))
         Assert.Contains("は存在しないフォルダーです", lr.CurrentLog.Single())
@@ -119,19 +103,16 @@ Public Class LorlaRexTests
     End Sub
 
     ''' <summary>in: x.jpg, 01.jpg (already named like a target), note.txt and sub/y.jpg.</summary>
-    Private Function MakeRenameFolder() As String
-        Dim strIn As String = NewFolder()
+    Private Sub MakeRenameFolder()
         MakeImage(Path.Combine(strIn, "x.jpg"), 20, 20)
         MakeImage(Path.Combine(strIn, "01.jpg"), 20, 20)
         MakeText(Path.Combine(strIn, "note.txt"), "note")
         MakeImage(Path.Combine(strIn, "sub", "y.jpg"), 20, 20)
-        Return strIn
-    End Function
+    End Sub
 
     <Fact>
     Public Sub NumericRename_RenumbersInPlaceResetOrCarriedOn()
-        Dim strIn As String = MakeRenameFolder()
-        Dim lr As New clsLorlaRex
+        MakeRenameFolder()
 
         Assert.True(lr.NumericRename(strIn, ".jpg", "", 2, 0, True))
         Assert.Equal({"01.jpg", "02.jpg", "note.txt"}, NamesIn(strIn))
@@ -145,10 +126,9 @@ Public Class LorlaRexTests
 
     <Fact>
     Public Sub NumericRename_RefusesAMissingFolderAndARejectedLeader()
-        Dim strIn As String = MakeRenameFolder()
-        Dim lr As New clsLorlaRex
+        MakeRenameFolder()
 
-        Assert.False(lr.NumericRename(strIn & sep & "none", ".jpg", "", 2, 0))
+        Assert.False(lr.NumericRename(Path.Combine(strIn, "none"), ".jpg", "", 2, 0))
         Assert.Contains("は存在しないフォルダーです", lr.CurrentLog.Single())
         Assert.False(lr.NumericRename(strIn, ".jpg", "a/b", 2, 0))
         Assert.Contains("はファイル名に不適切な文字を含んでいます", lr.CurrentLog.Single())
@@ -157,12 +137,10 @@ Public Class LorlaRexTests
 
     <Fact>
     Public Sub FolderHousekeeping()
-        Dim strRoot As String = NewFolder()
         MakeText(Path.Combine(strRoot, "a.txt"), "a")
         MakeText(Path.Combine(strRoot, "full", "b.txt"), "b")
         MakeText(Path.Combine(strRoot, "full", "deeper", "c.txt"), "c")
         Directory.CreateDirectory(Path.Combine(strRoot, "hollow", "inner"))
-        Dim lr As New clsLorlaRex
 
         Assert.Equal(3, lr.NumberOfFilesIn(strRoot))
 
@@ -179,12 +157,10 @@ Public Class LorlaRexTests
 
     <Fact>
     Public Sub RawCopy_OverwritesAndReturnsTheMd5()
-        Dim strRoot As String = NewFolder()
         Dim strSource As String = Path.Combine(strRoot, "s.txt")
         Dim strTarget As String = Path.Combine(strRoot, "t.txt")
         MakeText(strSource, "new text")
         MakeText(strTarget, "old")
-        Dim lr As New clsLorlaRex
 
         Assert.Equal(Md5Of(strSource), lr.RawCopy(strSource, strTarget))
         Assert.Equal("new text", File.ReadAllText(strTarget))
