@@ -10,6 +10,7 @@ Friend Class DialogAnswerer
     Implements IDisposable
 
     Private WithEvents tmrLook As New Timer With {.Interval = 50}
+    Private ReadOnly myAnswering As New List(Of Form)
     Friend ReadOnly Seen As New List(Of String)
     Friend FileName As String = ""
     Friend FolderName As String = ""
@@ -18,10 +19,20 @@ Friend Class DialogAnswerer
         tmrLook.Start()
     End Sub
 
+    ''' <remarks>
+    ''' A window can open while another is being answered, such as Mono's box over a file dialog
+    ''' that cannot find its last folder. Mono does not tick a timer again while its Tick runs, so
+    ''' the window is answered after the tick, and the timer goes on ticking in the new window's
+    ''' loop; the windows still being answered are passed over.
+    ''' </remarks>
     Private Sub tmrLook_Tick(sender As Object, e As EventArgs) Handles tmrLook.Tick
-        Dim myForm As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
+        Dim myForm As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not myAnswering.Contains(f))
         If myForm Is Nothing Then Exit Sub
-        tmrLook.Stop()
+        myAnswering.Add(myForm)
+        myForm.BeginInvoke(New Action(Sub() Answer(myForm)))
+    End Sub
+
+    Private Sub Answer(myForm As Form)
         Dim myLog = TryCast(myForm, NumRen.frmLOG)
         ' Mono's message box and common dialogs are forms of its own; their text and their
         ' dialog object are reached through its fields.
@@ -35,15 +46,18 @@ Friend Class DialogAnswerer
             myForm.AcceptButton.PerformClick()
         ElseIf TypeOf myOwner Is FileDialog Then
             Seen.Add("file")
-            For Each myCombo As ComboBox In myForm.Controls.OfType(Of ComboBox)()
-                If myCombo.GetType() Is GetType(ComboBox) AndAlso myCombo.DropDownStyle = ComboBoxStyle.DropDown Then myCombo.Text = FileName
+            ' The file's folder is typed in first: the dialog goes there, wherever it started.
+            For Each strText As String In {IO.Path.GetDirectoryName(FileName), FileName}
+                For Each myCombo As ComboBox In myForm.Controls.OfType(Of ComboBox)()
+                    If myCombo.GetType() Is GetType(ComboBox) AndAlso myCombo.DropDownStyle = ComboBoxStyle.DropDown Then myCombo.Text = strText
+                Next
+                myForm.AcceptButton.PerformClick()
             Next
-            myForm.AcceptButton.PerformClick()
         Else
             Seen.Add(myForm.Text & ": " & CStr(myForm.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(myForm)))
             myForm.Controls.OfType(Of Button)().First().PerformClick()
         End If
-        tmrLook.Start()
+        myAnswering.Remove(myForm)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
