@@ -3,8 +3,9 @@ Imports System.Windows.Forms
 
 ''' <summary>
 ''' Answers each modal window that opens while a test runs, as a person would: a message box is
-''' read and accepted, a file dialog gets FileName typed in, a folder dialog gets FolderName
-''' chosen, and the result window is read and closed. What each window showed goes into Seen.
+''' read and accepted, a file dialog gets FileName typed in (or is cancelled while it is
+''' Nothing), a folder dialog gets FolderName chosen, and the result window is read and closed.
+''' What each window showed goes into Seen.
 ''' </summary>
 Friend Class DialogAnswerer
     Implements IDisposable
@@ -44,6 +45,8 @@ Friend Class DialogAnswerer
             Seen.Add("folder")
             CType(myOwner, FolderBrowserDialog).SelectedPath = FolderName
             myForm.AcceptButton.PerformClick()
+        ElseIf TypeOf myOwner Is FileDialog AndAlso FileName Is Nothing Then
+            myForm.CancelButton.PerformClick()
         ElseIf TypeOf myOwner Is FileDialog Then
             Seen.Add("file")
             ' The file's folder is typed in first: the dialog goes there, wherever it started.

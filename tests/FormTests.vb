@@ -46,6 +46,11 @@ Public Class FormTests
         Next
         Assert.Equal(Enumerable.Repeat("ERROR: 数値は1～10の整数です" & vbCrLf & "2に設定しました", 3), answerer.Seen)
         Assert.Equal("IMG_00_a.jpg", frm.lblImage.Text)
+
+        ' While the digit count is cleared, the preview goes on without digits.
+        frm.tbxColNum.Text = ""
+        frm.tbxLeader.Text = "X"
+        Assert.Equal("X_a.jpg", frm.lblImage.Text)
     End Sub
 
     <Fact>
@@ -154,6 +159,16 @@ Public Class FormTests
         File.WriteAllText(strSettings, File.ReadAllText(strSettings).Replace("<AppName>NumRen<", "<AppName>Other<").Replace("<Leader>L<", "<Leader>M<"))
         frm.btnLoad.PerformClick()
         Assert.Equal(": 別のアプリケーションのデータです", answerer.Seen.Last())
+        Assert.Equal(strBefore, Snapshot())
+
+        ' Cancelled dialogs and a file that is not XML change nothing either.
+        answerer.FileName = Nothing
+        frm.btnSave.PerformClick()
+        frm.btnLoad.PerformClick()
+        answerer.FileName = strSettings
+        File.WriteAllText(strSettings, "not xml")
+        frm.btnLoad.PerformClick()
+        Assert.Equal(": データの読み込みに失敗しました", answerer.Seen.Last())
         Assert.Equal(strBefore, Snapshot())
     End Sub
 

@@ -46,7 +46,8 @@ Public Class LorlaRexTests
     Public Sub NumericRenameCopy_CarriesNumbersOnAndSkipsOtherFiles()
         MakeSource()
 
-        Assert.True(lr.NumericRenameCopy(strIn, strOut, ".jpg", ".JPG", "", "", False, 2, 0, False, False))
+        ' A source path ending in a separator, as a drive root does, still mirrors into the target.
+        Assert.True(lr.NumericRenameCopy(strIn & Path.DirectorySeparatorChar, strOut, ".jpg", ".JPG", "", "", False, 2, 0, False, False))
 
         Assert.Equal({"01.jpg", "02.jpg"}, NamesIn(strOut))
         Assert.Equal({"03.jpg"}, NamesIn(Path.Combine(strOut, "sub")))
@@ -66,11 +67,14 @@ Public Class LorlaRexTests
     <Fact>
     Public Sub NumericRenameCopy_ResizesToTheLimitAsJpeg()
         MakeImage(Path.Combine(strIn, "wide.png"), 200, 100)
+        MakeText(Path.Combine(strIn, "sub", "bad.png"), "not an image")
         Directory.CreateDirectory(strOut)
         lr.ResizeLimit = 100
         lr.InterpolationMode = "highqualitybicubic"
 
-        Assert.True(lr.NumericRenameCopy(strIn, strOut, ".jpg", ".PNG", "P", "", False, 1, 0))
+        ' The file that cannot be read as an image is logged and makes the run's result False.
+        Assert.False(lr.NumericRenameCopy(strIn, strOut, ".jpg", ".PNG", "P", "", False, 1, 0))
+        Assert.Contains(lr.CurrentLog, Function(s) s.StartsWith("LOG: ResizeCopy Error: "))
 
         Using myImage As Image = Image.FromFile(Path.Combine(strOut, "P1.jpg"))
             Assert.Equal(New Size(100, 50), myImage.Size)
@@ -113,9 +117,12 @@ Public Class LorlaRexTests
     <Fact>
     Public Sub NumericRename_RenumbersInPlaceResetOrCarriedOn()
         MakeRenameFolder()
+        Dim strAtFinish() As String = Nothing
+        AddHandler lr.Finished, Sub() strAtFinish = NamesIn(strIn)
 
         Assert.True(lr.NumericRename(strIn, ".jpg", "", 2, 0, True))
         Assert.Equal({"01.jpg", "02.jpg", "note.txt"}, NamesIn(strIn))
+        Assert.Equal(NamesIn(strIn), strAtFinish)
         Assert.Equal({"01.jpg"}, NamesIn(Path.Combine(strIn, "sub")))
 
         ' The extension matches in any case, and the new names take the one given.
@@ -164,6 +171,8 @@ Public Class LorlaRexTests
 
         Assert.Equal(Md5Of(strSource), lr.RawCopy(strSource, strTarget))
         Assert.Equal("new text", File.ReadAllText(strTarget))
+        ' The checksum leaves the copy closed, so it can be opened for writing alone.
+        File.Open(strTarget, FileMode.Open, FileAccess.ReadWrite, FileShare.None).Dispose()
 
         Assert.Equal("", lr.RawCopy(Path.Combine(strRoot, "none.txt"), strTarget))
         Assert.StartsWith("LOG: RawCopy Error: ", lr.CurrentLog.Last())

@@ -213,8 +213,8 @@ Public Class clsLorlaRex
         strF = New String("0"c, intCol)
 
 
+        NumericRename = recNumericRename(strBasePath, strExt, strLeader, strF, intCounter, ResetNumEachFolder)
         RaiseEvent Finished("NumericRename")
-        Return recNumericRename(strBasePath, strExt, strLeader, strF, intCounter, ResetNumEachFolder)
 
     End Function
 
@@ -261,8 +261,9 @@ Public Class clsLorlaRex
             For Each strFile In myFiles
                 myFileInfo = New System.IO.FileInfo(strFile)
                 ' strAimExts must hold uppercase extensions with dots, e.g. ".JPG.PNG". A file
-                ' with no extension matches, since InStr with an empty search string returns 1.
-                If InStr(strAimExts, UCase(myFileInfo.Extension)) > 0 Then
+                ' with no extension is not a target, though InStr with an empty search string
+                ' returns 1.
+                If myFileInfo.Extension <> "" AndAlso InStr(strAimExts, UCase(myFileInfo.Extension)) > 0 Then
                     intCounter += 1
                     ' E.g. target "D:\out", leader "P", counter 12, pattern "000", follower "_a",
                     ' strExt ".jpg" gives "D:\out\P012_a.jpg".
@@ -280,8 +281,9 @@ Public Class clsLorlaRex
                         End If
                     End If
                     ' An empty MD5 here means the copy failed, since the copy helpers return "" on
-                    ' error.
+                    ' error, and the result becomes False.
                     lstLog.Add(strLogRoutineHead & """" & strFile & """ TO """ & strTarget & """ MD5:" & strMd5)
+                    If strMd5 = "" Then recNumericRenameCopy = False
 
                 Else
                     '********************************************************************************
@@ -321,6 +323,7 @@ Public Class clsLorlaRex
 
                     strMd5 = RawCopy(strFile, strTarget)
                     lstLog.Add(strLogRoutineHead & """" & myFileInfo.FullName & """ TO """ & strStem & myFileInfo.Extension & """ MD5:" & strMd5)
+                    If strMd5 = "" Then recNumericRenameCopy = False
 
                     'NumericRenameCopy専用の終了通知
                     RaiseEvent DoneSingleFile("NumericRenameCopy")
@@ -353,7 +356,7 @@ Public Class clsLorlaRex
             For Each strDir In myDirs
                 ' Mirrors the relative path, e.g. "C:\in\sub" under base "C:\in" with target
                 ' "D:\out" gives "D:\out\sub".
-                strTarget = strPathTarget & strDir.Substring(Len(strPath))
+                strTarget = strPathTarget & strDir.Substring(Len(strPath.TrimEnd(IO.Path.DirectorySeparatorChar)))
                 If Not System.IO.Directory.Exists(strTarget) Then
                     System.IO.Directory.CreateDirectory(strTarget)
                 End If
@@ -499,11 +502,15 @@ Public Class clsLorlaRex
             End With
 
             myStream = New IO.FileStream(strTargetFile, IO.FileMode.Create)
-            myJpegBitmapEncoder = New JpegBitmapEncoder()
-            myJpegBitmapEncoder.Frames.Add(BitmapFrame.Create(myBitMapImage))
-            myJpegBitmapEncoder.Save(myStream)
-            ' The file must be closed before hashing so the checksum covers the finished file.
-            myStream.Close()
+            Try
+                myJpegBitmapEncoder = New JpegBitmapEncoder()
+                myJpegBitmapEncoder.Frames.Add(BitmapFrame.Create(myBitMapImage))
+                myJpegBitmapEncoder.Save(myStream)
+            Finally
+                ' The file must be closed before hashing so the checksum covers the finished file,
+                ' and is closed on failure too.
+                myStream.Close()
+            End Try
 
             Try
                 myBitMapImage = Nothing
@@ -569,16 +576,19 @@ Public Class clsLorlaRex
                     myNewBitMap = New System.Drawing.Bitmap(myOldBitMap, intNewWidth, intNewHeight)
 
                     myNewGraphics = System.Drawing.Graphics.FromImage(myNewBitMap)
-                    myNewGraphics.InterpolationMode = myInterpolationMode
+                    Try
+                        myNewGraphics.InterpolationMode = myInterpolationMode
 
-                    ' Redrawing applies the chosen interpolation mode to the scaling.
-                    myNewGraphics.DrawImage(myOldBitMap, 0, 0, intNewWidth, intNewHeight)
+                        ' Redrawing applies the chosen interpolation mode to the scaling.
+                        myNewGraphics.DrawImage(myOldBitMap, 0, 0, intNewWidth, intNewHeight)
 
-                    ' 保存
-                    myNewBitMap.Save(strTarget, System.Drawing.Imaging.ImageFormat.Jpeg)
-                    myOldBitMap.Dispose()
-                    myNewBitMap.Dispose()
-                    myNewGraphics.Dispose()
+                        ' 保存
+                        myNewBitMap.Save(strTarget, System.Drawing.Imaging.ImageFormat.Jpeg)
+                    Finally
+                        myOldBitMap.Dispose()
+                        myNewBitMap.Dispose()
+                        myNewGraphics.Dispose()
+                    End Try
 
                     myOldBitMap = Nothing
                     myNewBitMap = Nothing

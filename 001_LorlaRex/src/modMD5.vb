@@ -32,7 +32,9 @@ Module modmd5
     End Function
 
     Public Function getMd5Hash_File(target As String) As String
-        getMd5Hash_File = getMd5Hash_stream(File.OpenRead(target))
+        Using myStream As Stream = File.OpenRead(target)
+            getMd5Hash_File = getMd5Hash_stream(myStream)
+        End Using
     End Function
 
 End Module

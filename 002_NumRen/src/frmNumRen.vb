@@ -77,11 +77,13 @@ Public Class frmNumRen
                 Try
                     ' StreamWriter with a path creates the file or overwrites an existing one, so
                     ' each run replaces the previous log.
+                    ' Using closes the file even when a write fails.
                     fl_log = New IO.StreamWriter(tbxLogFileName.Text)
-                    For Each strLogMSG In clsMyFH.CurrentLog
-                        fl_log.WriteLine(strLogMSG)
-                    Next
-                    fl_log.Close()
+                    Using fl_log
+                        For Each strLogMSG In clsMyFH.CurrentLog
+                            fl_log.WriteLine(strLogMSG)
+                        Next
+                    End Using
                 Catch ex
                     MessageBox.Show("ログファイルが書き込めませんでした" & vbCrLf & ex.Message, "LOG-ERROR", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End Try
@@ -139,13 +141,13 @@ Public Class frmNumRen
     End Function
     Private Sub btnPathSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPathSelect.Click
         Dim fsd As New FolderBrowserDialog
-        fsd.ShowDialog()
+        If fsd.ShowDialog() <> DialogResult.OK Then Exit Sub
         tbxBasePath.Text = fsd.SelectedPath
     End Sub
 
     Private Sub btnPathSelect2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPathSelect2.Click
         Dim fsd As New FolderBrowserDialog
-        fsd.ShowDialog()
+        If fsd.ShowDialog() <> DialogResult.OK Then Exit Sub
         tbxTargetPath.Text = fsd.SelectedPath
     End Sub
 
@@ -155,7 +157,7 @@ Public Class frmNumRen
     Private Sub tbxExt_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbxExt.LostFocus
         Dim strTemp As String
         strTemp = Trim(tbxExt.Text)
-        If strTemp.Substring(0, 1) <> "." Then
+        If Not strTemp.StartsWith(".") Then
             tbxExt.Text = "." & strTemp
             ImageStringSet()
         Else
@@ -196,12 +198,11 @@ Public Class frmNumRen
     ''' "IMG_000_a.jpg".
     ''' </summary>
     Private Sub ImageStringSet()
-        lblImage.Text = tbxLeader.Text & New String("0"c, CInt(tbxColNum.Text)) & tbxFollower.Text & tbxExt.Text
+        lblImage.Text = tbxLeader.Text & New String("0"c, CInt(Val(tbxColNum.Text))) & tbxFollower.Text & tbxExt.Text
     End Sub
 
     ''' <summary>
-    ''' Exceptions are ignored because ImageStringSet throws while the digit-count field holds text
-    ''' CInt cannot convert.
+    ''' Exceptions from ImageStringSet are ignored.
     ''' </summary>
     Private Sub tbxExt_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbxExt.TextChanged
         Try
@@ -243,7 +244,7 @@ Public Class frmNumRen
         fileDia.CheckFileExists = False
         fileDia.Multiselect = False
 
-        fileDia.ShowDialog()
+        If fileDia.ShowDialog() <> DialogResult.OK Then Exit Sub
 
         tbxLogFileName.Text = fileDia.FileName
     End Sub
@@ -312,7 +313,7 @@ Public Class frmNumRen
         fileDia.CheckFileExists = False
         fileDia.Multiselect = False
 
-        fileDia.ShowDialog()
+        If fileDia.ShowDialog() <> DialogResult.OK Then Exit Sub
 
         Dim strTarget As String = fileDia.FileName
         Dim DTS As DataSet
@@ -399,13 +400,11 @@ Public Class frmNumRen
         fileDia.CheckFileExists = True
         fileDia.Multiselect = False
 
-        fileDia.ShowDialog()
+        If fileDia.ShowDialog() <> DialogResult.OK Then Exit Sub
 
         Dim strTarget As String = fileDia.FileName
         Dim DTS As DataSet
         DTS = New DataSet
-
-        DTS.ReadXml(strTarget)
 
         Dim BasePath As String = ""
         Dim TargetPath As String = ""
@@ -427,8 +426,9 @@ Public Class frmNumRen
         Dim blnLogFile As Boolean = False
         Dim strLogFileName As String = ""
         ' All values are read into locals first and applied to the controls only after every read
-        ' succeeds, so a file missing a table or column leaves the form unchanged.
+        ' succeeds, so a file that is not XML or lacks a table or column leaves the form unchanged.
         Try
+            DTS.ReadXml(strTarget)
             If DTS.Tables("AppInfo").Rows(0).Item("AppName").ToString <> My.Application.Info.ProductName Then
                 MessageBox.Show("別のアプリケーションのデータです")
                 Exit Sub
