@@ -236,13 +236,13 @@ Public Class clsLorlaRex
         recNumericRenameCopy = True
 
         Dim strLogRoutineHead As String = "LOG: NumericRename "
-        Dim strFile, strBase, strStem, strTarget, strMd5 As String
+        Dim strFile, strStem, strTarget, strMd5 As String
         Dim strLeader2 As String = ""
 
 
         '********************************************************************************
         '** 給与明細処理用に年月を指定する場合、"*F*"を番号の前に追跡、"F"の後に年月指定を入れる
-        Dim sngList As New List(Of String) '検索宇中でコピー対象外だったファイルを格納する
+        Dim lstOthers As New List(Of String) '検索宇中でコピー対象外だったファイルを格納する
         ' A leader starting with "*F*" is replaced by the current folder's name plus the rest,
         ' e.g. path "C:\in\A" with "*F*x" gives "Ax".
         If strLeader.Length >= 3 AndAlso strLeader.Substring(0, 3) = "*F*" Then
@@ -289,7 +289,7 @@ Public Class clsLorlaRex
                     '********************************************************************************
                     ' 対象外だったファイルは、格納していく (後の処理で追加コピーを行うため)
                     '********************************************************************************
-                    sngList.Add(strFile)
+                    lstOthers.Add(strFile)
                     '********************************************************************************
                 End If
 
@@ -304,12 +304,10 @@ Public Class clsLorlaRex
             ' 対象外だったファイル群を、或る場合は、追加コピーする(後の処理で追加コピーを行うため)
             '********************************************************************************
             If blnCopyOthers Then
-                For Each strFile In sngList
+                For Each strFile In lstOthers
                     myFileInfo = New System.IO.FileInfo(strFile)
 
                     strStem = myFileInfo.Name
-                    strBase = myFileInfo.FullName
-                    strBase = strBase.Substring(0, Len(strBase) - Len(strStem))
                     strStem = strStem.Substring(0, Len(strStem) - Len(myFileInfo.Extension))
 
                     ' Files that are not targets keep their own name, and "+" is added only while
@@ -332,7 +330,7 @@ Public Class clsLorlaRex
             Else
                 ' One DoneSingleFile per skipped file keeps the event count equal to the number of
                 ' files, as NumberOfFilesIn counts them.
-                For intCol As Integer = 1 To sngList.Count
+                For i As Integer = 1 To lstOthers.Count
                     'NumericRenameCopy専用の終了通知
                     RaiseEvent DoneSingleFile("NumericRenameCopy")
                 Next

@@ -5,7 +5,7 @@ Imports System.Security.Cryptography
 ''' <summary>
 ''' Helpers that return an MD5 checksum as lowercase hexadecimal text, used to log each copied file.
 ''' </summary>
-Module modmd5
+Module modMD5
 
     '参考文献
     ' http://www.atmarkit.co.jp/fdotnet/securitytips/075md5sum/md5sum.html
@@ -27,7 +27,7 @@ Module modmd5
             strBuf.Append(hash(i).ToString("X2").ToLower())
         Next
 
-        Getmd5Hash_stream = strBuf.ToString()
+        getMd5Hash_stream = strBuf.ToString()
 
     End Function
 
