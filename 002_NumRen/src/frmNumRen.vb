@@ -16,7 +16,7 @@ Public Class frmNumRen
         clsMyFH = New clsLorlaRex
         Dim result As Boolean, strResult As String, ex As Exception
         Dim strJudge As String = ""
-        Dim blnOutput As Boolean
+        Dim blnEraseEmptyFolder As Boolean
 
         Dim fl_log As IO.TextWriter, strLogMSG As String
         ' The source folder is checked before anything is done to the target, so a bad source
@@ -52,7 +52,7 @@ Public Class frmNumRen
         If cbxExtTiff.Checked Then strJudge &= ".TIFF"
 
         ' The value passed is the inverse of the "copy empty folders too" checkbox.
-        blnOutput = Not cbxEmptyFolderCopy.Checked
+        blnEraseEmptyFolder = Not cbxEmptyFolderCopy.Checked
 
         Try
             clsMyFH.ResizeLimit = Me.intSizeLimit
@@ -65,7 +65,7 @@ Public Class frmNumRen
             ' CInt on the digit-count text throws if it is empty or non-numeric; the outer Catch
             ' handles that and restores the cursor, because an exception here skips the reset on
             ' the next line.
-            result = clsMyFH.NumericRenameCopy(tbxBasePath.Text, tbxTargetPath.Text, tbxExt.Text, strJudge, tbxLeader.Text, tbxFollower.Text, cbxCopyOthers.Checked, CInt(tbxColNum.Text), 0, cbxResetNum.Checked, blnOutput)
+            result = clsMyFH.NumericRenameCopy(tbxBasePath.Text, tbxTargetPath.Text, tbxExt.Text, strJudge, tbxLeader.Text, tbxFollower.Text, cbxCopyOthers.Checked, CInt(tbxColNum.Text), 0, cbxResetNum.Checked, blnEraseEmptyFolder)
             Cursor = Cursors.Default
             If result Then
                 strResult = "正常に終了しました"
@@ -119,7 +119,7 @@ Public Class frmNumRen
         ProgressBar1.Value = 0
     End Sub
 
-    Private Sub GrowProgessBar() Handles clsMyFH.DoneSingleFile
+    Private Sub GrowProgressBar() Handles clsMyFH.DoneSingleFile
         intFinishedCount += 1
         ' With 3 of 8 files done, 3 / 8 * 100 = 37.5, and CInt rounds this to 38.
         ProgressBar1.Value = Max100(CInt(intFinishedCount / intFilesCount * 100))
@@ -441,8 +441,8 @@ Public Class frmNumRen
             TargetPath = DTS.Tables("FieldData").Rows(0).Item("TargetPath").ToString
             blnForceEmpty = S2B(DTS.Tables("FieldData").Rows(0).Item("ForceEmpty").ToString)
             blnJPG = S2B(DTS.Tables("FieldData").Rows(0).Item("JPG").ToString)
-            blnGIF = S2B(DTS.Tables("FieldData").Rows(0).Item("BMP").ToString)
-            blnBMP = S2B(DTS.Tables("FieldData").Rows(0).Item("GIF").ToString)
+            blnBMP = S2B(DTS.Tables("FieldData").Rows(0).Item("BMP").ToString)
+            blnGIF = S2B(DTS.Tables("FieldData").Rows(0).Item("GIF").ToString)
             blnPNG = S2B(DTS.Tables("FieldData").Rows(0).Item("PNG").ToString)
             blnTiff = S2B(DTS.Tables("FieldData").Rows(0).Item("Tiff").ToString)
             blnCopyOthers = S2B(DTS.Tables("FieldData").Rows(0).Item("CopyOthers").ToString)
@@ -471,8 +471,8 @@ Public Class frmNumRen
         cbxForceEmpty.Checked = blnForceEmpty
 
         cbxExtJPG.Checked = blnJPG
-        cbxExtBMP.Checked = blnGIF
-        cbxExtGIF.Checked = blnBMP
+        cbxExtBMP.Checked = blnBMP
+        cbxExtGIF.Checked = blnGIF
         cbxExtPNG.Checked = blnPNG
         cbxExtTiff.Checked = blnTiff
 
